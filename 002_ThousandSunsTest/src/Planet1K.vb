@@ -105,7 +105,7 @@ Public Class Planet1K
     End Property
 
     ''' <summary>
-    ''' The order matters. WorldType drives size, atmosphere, climate and hydro. Atmosphere needs
+    ''' The order matters. WorldType drives size, atmosphere, climate, hydro and population. Atmosphere needs
     ''' Diameter. Government reads Population, and Law reads the LawModifier set by population.
     ''' </summary>
     Public Sub Generate()
@@ -197,7 +197,7 @@ Public Class Planet1K
         Dim Roll As Int32
         Dim Item As PopLaw
 
-        Roll = D(12)
+        Roll = D(12) + Modifiers.Population
         Select Case Region
             Case RegionEnum.Core, RegionEnum.Homeworld
                 Roll += 1
