@@ -38,18 +38,21 @@ Public Class LibraryTests
         Assert.Equal("Low", ranged.Generate(1))
         Assert.Equal("Low", ranged.Generate(3))
         Assert.Equal("High", ranged.Generate(5))
+        Assert.Equal("Dice", table.Generate(4))
     End Sub
 
     <Fact>
     Public Sub GenericTableGeneratesByRange()
         Dim empty As New GenericTable(Of String)
         Assert.Null(empty.Generate())
+        Assert.Null(empty.Generate(1))
 
         Dim table As New GenericTable(Of Integer)
         table.Add(New GenericItem(Of Integer)(10, 1, 3))
         table.Add(New GenericItem(Of Integer)(20, 3, 6))
         Assert.Equal(10, table.Generate(3))
         Assert.Equal(20, table.Generate(4))
+        Assert.Equal(0, table.Generate(7))
         Assert.Contains(table.Generate(), {10, 20})
     End Sub
 

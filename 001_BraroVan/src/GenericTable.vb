@@ -30,16 +30,17 @@ Public Class GenericTable(Of T)
     End Function
 
     ''' <summary>
-    ''' Entries are checked in list order; where ranges overlap the earlier one wins.
+    ''' Entries are checked in list order; where ranges overlap the earlier one wins. An empty table,
+    ''' or a roll that no entry covers, returns Nothing, the default of T.
     ''' </summary>
     Public Function Generate(ByVal Roll As Integer) As T
         Dim Entry As GenericItem(Of T) = Nothing
 
         For Each Entry In Me
-            If Roll <= Entry.HiValue And Roll >= Entry.LoValue Then Exit For
+            If Roll <= Entry.HiValue And Roll >= Entry.LoValue Then Return Entry.Item
         Next Entry
 
-        Return Entry.Item
+        Return Nothing
     End Function
 
 End Class

@@ -31,16 +31,21 @@ Public Class RandomTable
     End Function
 
     ''' <summary>
-    ''' Entries are checked in list order; where ranges overlap the earlier one wins.
+    ''' Entries are checked in list order; where ranges overlap the earlier one wins. Nested tables
+    ''' have no range and are skipped; a roll that no entry covers returns an empty string.
     ''' </summary>
     Public Function Generate(ByVal Roll As Integer) As String
 
-        Dim Entry As New TableItem
+        Dim Entry As ITableEntry
 
         For Each Entry In Me
-            If Roll <= Entry.HiValue And Roll >= Entry.LoValue Then Exit For
+            If TypeOf Entry Is TableItem Then
+                With CType(Entry, TableItem)
+                    If Roll <= .HiValue And Roll >= .LoValue Then Return .Description
+                End With
+            End If
         Next Entry
 
-        Return Entry.Description
+        Return ""
     End Function
 End Class
