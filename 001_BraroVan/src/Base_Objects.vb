@@ -90,11 +90,9 @@ Public Class ObjectList(Of L As {ObjectList(Of L, T), New}, T As {BaseObject(Of 
         Dim V As Double = File.ReadDouble
         Dim I As Integer
         Dim C As Integer
-        Dim NewClass As T = Nothing
-        Dim NewItem As T = NewClass
+        Dim NewItem As T
 
         I = File.ReadInt32
-        C = 0
         For C = 1 To I
             NewItem = Add()
             NewItem.Read(File)
