@@ -11,7 +11,7 @@ Public Class WorldTypeTableItem
     End Sub
 
     Public Sub New(ByVal Item As WorldTypeEnum)
-        MyBase.New()
+        MyBase.new()
         Me.Item = Item
     End Sub
 
